@@ -998,4 +998,132 @@ Getout:
 
 #End Region
 
+#Region "loading_dock"
+
+    ''' <summary>
+    ''' A truck stands at the loading dock with three cartons on the dock. Each of the first three
+    ''' presses slides one carton into the truck, the fourth closes the truck and sends it away, and
+    ''' a last press ends the toy.
+    ''' </summary>
+    Public Sub loading_dock()
+
+        clearPicBoxes()
+        Keystrokes.up_pressed = True
+        Keystrokes.pressed_esc = False
+        Sound.Stop()
+
+        Dim Canvas As Graphics
+        Canvas = CreateGraphics()
+
+        Dim musicPlayer As Microsoft.DirectX.AudioVideoPlayback.Audio
+        startMusic(musicPlayer)
+
+        Dim sound_conveyorbelt As New System.Media.SoundPlayer
+        sound_conveyorbelt.SoundLocation = globvars.appPath & "conveyor_belt.wav"
+        sound_conveyorbelt.Load()
+        Dim sound_truck As New System.Media.SoundPlayer
+        sound_truck.SoundLocation = globvars.appPath & "forklift_forward.wav"
+        sound_truck.Load()
+
+        initSwitchPrompt(0, 0, "TOPRIGHT")
+        initPressesInfo(4)
+
+        'The dock, with the truck backed up against its right side
+        Dim dock As JLSgraphic = Nothing
+        init_JLSgraphic(dock, globvars.appPath & "loading_dock_dock.png", 0, 0, "", "HIDE")
+        dock.X = 0
+        dock.Y = Me.Height - dock.Height - 50
+        show_JLSgraphic(dock)
+
+        Dim truck As JLSgraphic = Nothing
+        init_JLSgraphic(truck, globvars.appPath & "loading_dock_truck.png", 0, 0, _
+                        globvars.appPath & "loading_dock_truck_closed.png", "HIDE")
+        truck.X = dock.X + dock.Width
+        truck.Y = dock.Y + dock.Height - truck.Height
+        show_JLSgraphic(truck)
+
+        'Three cartons in a row on the dock, carton 1 nearest the truck
+        Dim carton(3) As JLSgraphic
+        For n As Integer = 1 To 3
+            init_JLSgraphic(carton(n), globvars.appPath & "loading_dock_carton.png", 0, 0, "", "HIDE")
+            carton(n).X = dock.X + dock.Width - n * (carton(n).Width + 20)
+            carton(n).Y = dock.Y - carton(n).Height
+            show_JLSgraphic(carton(n))
+        Next
+
+        For n As Integer = 1 To 3
+            ActivateSwitchPrompt()
+            While True
+                System.Windows.Forms.Application.DoEvents()
+                wait_for_step()
+                System.Windows.Forms.Application.DoEvents()
+                If Keystrokes.pressed_esc Or Keystrokes.pressed_a Then GoTo Getout
+                If Keystrokes.pressed_enter Then Exit While
+            End While
+            DeactivateSwitchPrompt()
+            RefreshPressesInfo()
+            pauseMusic(musicPlayer)
+
+            ' The carton slides into the truck, the first one to the far end.
+            sound_conveyorbelt.PlayLooping()
+            move_JLSgraphic_Until(carton(n), "RIGHT", truck.X + truck.Width - n * (carton(n).Width + 20), setKillCycles)
+            sound_conveyorbelt.Stop()
+            playSyncSoundDX(globvars.appPath & "forklift_first_drop.wav")
+            RestartMusic(musicPlayer)
+        Next
+
+        'The truck closes up and drives away
+        ActivateSwitchPrompt()
+        While True
+            System.Windows.Forms.Application.DoEvents()
+            wait_for_step()
+            System.Windows.Forms.Application.DoEvents()
+            If Keystrokes.pressed_esc Or Keystrokes.pressed_a Then GoTo Getout
+            If Keystrokes.pressed_enter Then Exit While
+        End While
+        DeactivateSwitchPrompt()
+        RefreshPressesInfo()
+        pauseMusic(musicPlayer)
+
+        toggle_file_JLSgraphic(truck)
+        sound_truck.PlayLooping()
+        move_JLSgraphic_Until(truck, "RIGHT", Me.Width, setKillCycles)
+        sound_truck.Stop()
+        RestartMusic(musicPlayer)
+
+        'Done with Toy
+        ActivateSwitchPrompt()
+        While True
+            System.Windows.Forms.Application.DoEvents()
+            wait_for_step()
+            System.Windows.Forms.Application.DoEvents()
+            If Keystrokes.pressed_esc Or Keystrokes.pressed_a Then GoTo Getout
+            If Keystrokes.pressed_enter Then Exit While
+        End While
+        DeactivateSwitchPrompt()
+        RefreshPressesInfo()
+
+Getout:
+        Sound.Stop()
+        musicPlayer.Stop()
+        musicPlayer.Dispose()
+        musicPlayer = Nothing
+        Timer_Switch.Enabled = False
+        Timer_Switch_Visible.Enabled = False
+        Toy_Over()
+
+        Canvas.Clear(System.Drawing.Color.Black)
+        Canvas.Dispose()
+
+        sound_conveyorbelt.Dispose()
+        sound_conveyorbelt = Nothing
+        sound_truck.Dispose()
+        sound_truck = Nothing
+
+        activityStatus = "Finished the activity"
+
+    End Sub
+
+#End Region
+
 End Class

@@ -255,10 +255,10 @@ Partial Public Class Form1
         Dim music_change As Audio
 
         Dim gripper As JLSgraphic
-        Dim GripperU As TORBEROGraphic
+        Dim GripperU As JLSgraphic
         Dim XyGripperMoveSound As System.Media.SoundPlayer
         Dim XyGripperDropSound As System.Media.SoundPlayer
-        Dim bar As TORBEROGraphic
+        Dim bar As JLSgraphic
 
         Dim showgripper As Boolean
         Dim g As System.Drawing.Graphics

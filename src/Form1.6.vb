@@ -443,6 +443,17 @@ Partial Public Class Form1
     Private Sub DXRewardSoundEnds(ByVal sender As Object, ByVal e As System.EventArgs)
         DXRewardSound_is_playing = False
     End Sub
+
+    ' Plays one sound to its end, as Toy_Over plays the reward sound
+    Private Sub playSyncSoundDX(ByVal parm_filename As String)
+        DXSound_is_playing = True
+        soundDX = Audio.FromFile(parm_filename)
+        AddHandler soundDX.Ending, AddressOf DXSoundEnds
+        soundDX.Play()
+        Do While DXSound_is_playing = True
+            Application.DoEvents()
+        Loop
+    End Sub
 #End Region
 
     ''' <summary>

@@ -95,6 +95,43 @@ Partial Public Class Form1
     End Sub
 
     '**************************************************************
+    Private Sub switchStrings(ByRef parm_string1 As String, ByRef parm_string2 As String)
+        Dim temp As String
+        temp = parm_string1
+        parm_string1 = parm_string2
+        parm_string2 = temp
+    End Sub
+
+    '**************************************************************
+    ' The animation delay: the empty counting loop of move_calibration_object, taken parm_times times.
+    Private Sub kill_time(ByVal parm_cycles As Double, ByVal parm_times As Integer)
+        Dim i As Integer
+        Dim j As Double
+        For i = 1 To parm_times
+            For j = 1 To parm_cycles
+            Next
+        Next
+    End Sub
+
+    '**************************************************************
+    ' Waits for the next switch press, or for Esc or the second switch.
+    Private Sub wait_for_step()
+        pressed_enter = False
+        Do Until pressed_enter Or pressed_esc Or pressed_a
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+    End Sub
+
+    '**************************************************************
+    Private Sub TORBERO_sleep(ByVal parm_seconds As Double)
+        Dim wake As DateTime
+        wake = Now.AddSeconds(parm_seconds)
+        Do While Now < wake
+            System.Windows.Forms.Application.DoEvents()
+        Loop
+    End Sub
+
+    '**************************************************************
     Private Sub init_JLSsprite(ByRef parm_JLSsprite As JLSsprite, ByVal parm_filename As String, ByVal parm_startingFrame As Integer, ByVal parm_x As Integer, ByVal parm_y As Integer, ByVal parm_numframes As Integer, ByVal parm_extension As String)
         Dim g As Graphics
         Dim m_bmp As Bitmap
