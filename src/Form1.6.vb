@@ -457,6 +457,63 @@ Partial Public Class Form1
 #End Region
 
     ''' <summary>
+    ''' Sets the program's folder and the stock file names that the rest of the code reads, and puts
+    ''' the background songs in a random order, each song once.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim i, j, temp As Integer
+
+        appPath = IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location) & IO.Path.DirectorySeparatorChar
+
+        ' In the order of RadioButton1 to RadioButton5
+        switchImage(1) = appPath & "switch_green.png"
+        switchImage(2) = appPath & "switch_red.png"
+        switchImage(3) = appPath & "switch_yellow.png"
+        switchImage(4) = appPath & "switch_blue.png"
+        switchImage(5) = appPath & "switch_purple.png"
+
+        ' In the order of Check_Audio_Prompt_1 to Check_Audio_Prompt_7
+        audioPromptFilenames(1) = appPath & "prompt_press.wav"
+        audioPromptFilenames(2) = appPath & "prompt_your_turn.wav"
+        audioPromptFilenames(3) = appPath & "prompt_make_it_go.wav"
+        audioPromptFilenames(4) = appPath & "prompt_you_do_it.wav"
+        audioPromptFilenames(5) = appPath & "prompt_press_the_switch.wav"
+        audioPromptFilenames(6) = appPath & "prompt_touch_the_screen.wav"
+        audioPromptFilenames(7) = appPath & "prompt_click_the_mouse.wav"
+
+        For i = 1 To 7
+            rewardFilenames(i) = appPath & "reward_" & LTrim(RTrim(Str(i))) & ".wav"
+            rewardTextNames(i) = appPath & "reward_" & LTrim(RTrim(Str(i))) & ".png"
+        Next
+
+        Randomize()
+        For i = 1 To NumBackgroundSongs
+            songArray(i) = i
+        Next
+        For i = NumBackgroundSongs To 2 Step -1
+            j = Int(Rnd() * i) + 1
+            temp = songArray(i)
+            songArray(i) = songArray(j)
+            songArray(j) = temp
+        Next
+
+        show_main_menu()
+    End Sub
+
+    Private Sub PicStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicStart.Click
+        show_logon()
+    End Sub
+
+    Private Sub PicOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicOptions.Click
+        show_options()
+    End Sub
+
+    ' The window has no border, so this picture is the way out of the program.
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+        Close()
+    End Sub
+
+    ''' <summary>
     ''' Drawing done through CreateGraphics is not kept by the form, so the surface is cleared to
     ''' black before the logo panel is shown in place of the options panel.
     ''' </summary>

@@ -39,6 +39,38 @@ Module Harness
         Loop
     End Sub
 
+    ' Clicks a control through its own Click event, as a mouse click does.
+    Public Sub ClickOn(ByVal target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Private WithEvents feeder As New Timer With {.Interval = 100}
+    Private fedForm As Form
+
+    ' Logs Teacher on at the quickest speed, ticks the given activities and plays them once, with a
+    ' mouse click on the form every tenth of a second.
+    Public Sub PlayOnce(ByVal form As toys.Form1, ByVal ParamArray activities As Integer())
+        ClickOn(form.PicStart)
+        form.ListLogon.Text = "Teacher"
+        toys.Settings.setKillCycles = 1
+        For i = 0 To 11
+            form.CheckActivity.SetItemChecked(i, activities.Contains(i))
+        Next
+        form.startActivity.Text = form.Activity(activities(0))
+        form.RadioMenuNoLoop.Checked = True
+        fedForm = form
+        feeder.Enabled = True
+        form.ButtonStartActivities.PerformClick()
+        feeder.Enabled = False
+    End Sub
+
+    Private Sub feeder_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles feeder.Tick
+        Dim args As New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fedForm, {args})
+        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fedForm, {args})
+    End Sub
+
     Public Sub Press(ByVal form As Form, ByVal key As Keys)
         Dim args As New KeyEventArgs(key)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {args})

@@ -105,7 +105,7 @@ Namespace Microsoft.DirectX.AudioVideoPlayback
                 Dim rate As Integer = rates(rateIndex) \ If(mpeg1, 1, 2)
                 Dim samples As Integer = If(mpeg1, 1152, 576)
                 Dim bitrate As Integer = If(mpeg1, bitrates1(bitIndex), bitrates2(bitIndex)) * 1000
-                offset += samples \ 8 * bitrate \ rate + ((data(offset + 2) >> 1) And 1)
+                offset += CInt(Math.Floor(samples / 8 * bitrate / rate)) + ((data(offset + 2) >> 1) And 1)
                 seconds += samples / rate
                 frames += 1
             Loop
