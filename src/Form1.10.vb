@@ -803,6 +803,38 @@ Partial Public Class Form1
         up_clicked = True
     End Sub
 
+    '----------------------------------------------------------------------------------------------------------------------------------------------
+    'Keyboard switches: <Enter> is switch 1, <Space> is switch 2, <Esc> ends the session
+    '----------------------------------------------------------------------------------------------------------------------------------------------
+
+    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        Dim mouse_up As Boolean
+        If e.KeyCode = Keys.Enter Then
+            ' A held key repeats its KeyDown, so only the first one after a KeyUp is a press. It is
+            ' judged as a mouse press, without touching the mouse's own up_clicked.
+            If up_pressed = False Then
+                Exit Sub
+            End If
+            up_pressed = False
+            mouse_up = up_clicked
+            up_clicked = True
+            picbox_Mousedown()
+            up_clicked = mouse_up
+        End If
+        If e.KeyCode = Keys.Space Then
+            pressed_a = True
+        End If
+        If e.KeyCode = Keys.Escape Then
+            pressed_esc = True
+        End If
+    End Sub
+
+    Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+        If e.KeyCode = Keys.Enter Then
+            up_pressed = True
+        End If
+    End Sub
+
     Private Sub RadioOneSwitch_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioOneSwitch.CheckedChanged
 
     End Sub

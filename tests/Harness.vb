@@ -47,10 +47,11 @@ Module Harness
 
     Private WithEvents feeder As New Timer With {.Interval = 100}
     Private fedForm As Form
+    Private fedKey As Keys
 
-    ' Logs Teacher on at the quickest speed, ticks the given activities and plays them once, with a
-    ' mouse click on the form every tenth of a second.
-    Public Sub PlayOnce(ByVal form As toys.Form1, ByVal ParamArray activities As Integer())
+    ' Logs Teacher on at the quickest speed, ticks the given activities and plays them, looping or
+    ' once, with a mouse click on the form (or the given key) every tenth of a second.
+    Public Sub Play(ByVal form As toys.Form1, ByVal key As Keys, ByVal looping As Boolean, ByVal ParamArray activities As Integer())
         ClickOn(form.PicStart)
         form.ListLogon.Text = "Teacher"
         toys.Settings.setKillCycles = 1
@@ -58,23 +59,40 @@ Module Harness
             form.CheckActivity.SetItemChecked(i, activities.Contains(i))
         Next
         form.startActivity.Text = form.Activity(activities(0))
-        form.RadioMenuNoLoop.Checked = True
+        form.RadioMenuLoop.Checked = looping
+        form.RadioMenuNoLoop.Checked = Not looping
         fedForm = form
+        fedKey = key
         feeder.Enabled = True
         form.ButtonStartActivities.PerformClick()
         feeder.Enabled = False
     End Sub
 
+    Public Sub PlayOnce(ByVal form As toys.Form1, ByVal ParamArray activities As Integer())
+        Play(form, Keys.None, False, activities)
+    End Sub
+
     Private Sub feeder_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles feeder.Tick
+        If fedKey <> Keys.None Then
+            Press(fedForm, fedKey)
+            Exit Sub
+        End If
         Dim args As New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)
         GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fedForm, {args})
         GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fedForm, {args})
     End Sub
 
     Public Sub Press(ByVal form As Form, ByVal key As Keys)
-        Dim args As New KeyEventArgs(key)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {args})
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {args})
+        KeyDown(form, key)
+        KeyUp(form, key)
+    End Sub
+
+    Public Sub KeyDown(ByVal form As Form, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New KeyEventArgs(key)})
+    End Sub
+
+    Public Sub KeyUp(ByVal form As Form, ByVal key As Keys)
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {New KeyEventArgs(key)})
     End Sub
 
 End Module

@@ -1,0 +1,46 @@
+Public Class KeyTests
+
+    <Fact>
+    Public Sub EnterIsAcceptedUnderTheMouseRulesAndCountsOnceWhileHeld()
+        Dim form = StartForm()
+        toys.statsNumPresses = 0
+        toys.Settings.setWaitForPrompt = 1
+        toys.Settings.setSwitchInterval = 5
+        toys.switchDisplayed = False
+        toys.up_pressed = True
+        Press(form, Keys.Enter)
+        Assert.False(toys.pressed_enter)
+        Assert.Equal(0, toys.statsNumPresses)
+
+        toys.switchDisplayed = True
+        KeyDown(form, Keys.Enter)
+        KeyDown(form, Keys.Enter)
+        Assert.True(toys.pressed_enter)
+        Assert.Equal(1, toys.statsNumPresses)
+        KeyUp(form, Keys.Enter)
+        Press(form, Keys.Enter)
+        Assert.Equal(2, toys.statsNumPresses)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpaceEndsTheToyAndMovesToTheNextTickedOne()
+        Dim form = StartForm()
+        Play(form, Keys.Space, False, 6, 8)
+        Assert.Equal(form.Activity(8), form.currentActivity)
+        Assert.Equal(0, toys.statsNumGoodPresses)
+        Assert.True(form.FrameLogon.Visible)
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EscEndsALoopingSessionAndShowsTheLogonScreen()
+        Dim form = StartForm()
+        Play(form, Keys.Escape, True, 6, 8)
+        Assert.Equal(form.Activity(6), form.currentActivity)
+        Assert.False(toys.pressed_esc)
+        Assert.True(form.FrameLogon.Visible)
+        form.Close()
+    End Sub
+
+End Class
