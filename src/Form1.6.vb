@@ -57,6 +57,19 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Loads the picked student's options into the tabs, so that every tab shows and saves that
+    ''' student's options, and names the student on the tabs.
+    ''' </summary>
+    Private Sub studentlist_SelectedIndexChanged(ByVal Sender As Object, ByVal e As System.EventArgs) Handles studentlist.SelectedIndexChanged
+        setStudentName = studentlist.Text
+        populate_screen_options(setStudentName)
+        LabelStudentMusic.Text = "Background music for " & setStudentName
+        LabelStudentSpeed.Text = "Animation speed for " & setStudentName
+        LabelStudentAudio.Text = "Audio prompt for " & setStudentName
+        LabelStats.Text = "Data for " & setStudentName
+    End Sub
+
+    ''' <summary>
     ''' Removes every per-student file (audio prompt, options, checked toys, text and csv stats) and
     ''' then drops the name from the list. The files are keyed by the shared setStudentId and not by
     ''' the selected name, so both must refer to the same student when this runs.
