@@ -12,6 +12,10 @@ Module Harness
     Private WithEvents answerer As New Timer With {.Interval = 50}
 
     Public Function StartForm() As toys.Form1
+        ' The sound players of earlier tests hold PulseAudio connections until they are finalized,
+        ' and the server takes 64 at most.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dialogs.Clear()
         answerer.Enabled = True
         Dim form As New toys.Form1
@@ -39,6 +43,23 @@ Module Harness
         Loop
     End Sub
 
+    ' Adds a student on the options screen and returns their id.
+    Public Function AddStudent(ByVal form As toys.Form1, ByVal name As String) As Integer
+        ClickOn(form.PicOptions)
+        form.TabControl1.SelectedTab = form.TabPage1
+        form.TextAddStudent.Text = name
+        form.ButtonAddStudent.PerformClick()
+        Pump(0.3)
+        Return toys.Settings.setStudentId
+    End Function
+
+    ' Removes every student's files but Teacher's options, and all statistics.
+    Public Sub RemoveStudents()
+        For Each name In Directory.GetFiles(toys.appPath, "student_*").Concat(Directory.GetFiles(toys.appPath, "stats_*"))
+            If Not Path.GetFileName(name).StartsWith("student_1111_options") Then File.Delete(name)
+        Next
+    End Sub
+
     ' Clicks a control through its own Click event, as a mouse click does.
     Public Sub ClickOn(ByVal target As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})
@@ -49,11 +70,11 @@ Module Harness
     Private fedForm As Form
     Private fedKey As Keys
 
-    ' Logs Teacher on at the quickest speed, ticks the given activities and plays them, looping or
-    ' once, with a mouse click on the form (or the given key) every tenth of a second.
-    Public Sub Play(ByVal form As toys.Form1, ByVal key As Keys, ByVal looping As Boolean, ByVal ParamArray activities As Integer())
+    ' Logs the student on at the quickest speed, ticks the given activities and plays them, looping
+    ' or once, with a mouse click on the form (or the given key) every tenth of a second.
+    Public Sub Play(ByVal form As toys.Form1, ByVal student As String, ByVal key As Keys, ByVal looping As Boolean, ByVal ParamArray activities As Integer())
         ClickOn(form.PicStart)
-        form.ListLogon.Text = "Teacher"
+        form.ListLogon.Text = student
         toys.Settings.setKillCycles = 1
         For i = 0 To 11
             form.CheckActivity.SetItemChecked(i, activities.Contains(i))
@@ -68,8 +89,8 @@ Module Harness
         feeder.Enabled = False
     End Sub
 
-    Public Sub PlayOnce(ByVal form As toys.Form1, ByVal ParamArray activities As Integer())
-        Play(form, Keys.None, False, activities)
+    Public Sub PlayOnce(ByVal form As toys.Form1, ByVal student As String, ByVal ParamArray activities As Integer())
+        Play(form, student, Keys.None, False, activities)
     End Sub
 
     Private Sub feeder_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles feeder.Tick

@@ -26,7 +26,7 @@ Public Class KeyTests
     <Fact>
     Public Sub SpaceEndsTheToyAndMovesToTheNextTickedOne()
         Dim form = StartForm()
-        Play(form, Keys.Space, False, 6, 8)
+        Play(form, "Teacher", Keys.Space, False, 6, 8)
         Assert.Equal(form.Activity(8), form.currentActivity)
         Assert.Equal(0, toys.statsNumGoodPresses)
         Assert.True(form.FrameLogon.Visible)
@@ -36,7 +36,7 @@ Public Class KeyTests
     <Fact>
     Public Sub EscEndsALoopingSessionAndShowsTheLogonScreen()
         Dim form = StartForm()
-        Play(form, Keys.Escape, True, 6, 8)
+        Play(form, "Teacher", Keys.Escape, True, 6, 8)
         Assert.Equal(form.Activity(6), form.currentActivity)
         Assert.False(toys.pressed_esc)
         Assert.True(form.FrameLogon.Visible)

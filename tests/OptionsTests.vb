@@ -5,24 +5,15 @@ Public Class OptionsTests
 
     Public Sub New()
         form = StartForm()
-        ClickOn(form.PicOptions)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each name In Directory.GetFiles(toys.appPath, "student_*")
-            If Not Path.GetFileName(name).StartsWith("student_1111_") Then File.Delete(name)
-        Next
-        For Each name In Directory.GetFiles(toys.appPath, "stats_*")
-            File.Delete(name)
-        Next
+        RemoveStudents()
         form.Close()
     End Sub
 
     Private Function AddStudent(ByVal name As String) As Integer
-        form.TextAddStudent.Text = name
-        form.ButtonAddStudent.PerformClick()
-        Pump(0.3)
-        Return toys.Settings.setStudentId
+        Return Harness.AddStudent(form, name)
     End Function
 
     Private Function OptionsFile(ByVal id As Integer) As String()
