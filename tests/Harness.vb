@@ -16,6 +16,8 @@ Module Harness
         ' and the server takes 64 at most.
         GC.Collect()
         GC.WaitForPendingFinalizers()
+        ' As at the program's start, no student is chosen yet.
+        toys.Settings.setStudentName = ""
         Dialogs.Clear()
         answerer.Enabled = True
         Dim form As New toys.Form1
