@@ -16,6 +16,9 @@ Module Harness
         ' and the server takes 64 at most.
         GC.Collect()
         GC.WaitForPendingFinalizers()
+        ' Mono's SoundPlayer loops each sound on a pool thread: one that starts late, after its Stop,
+        ' plays on beside the next one and can crash the sound library.
+        Threading.ThreadPool.SetMinThreads(64, 64)
         ' As at the program's start, no student is chosen yet.
         toys.Settings.setStudentName = ""
         Dialogs.Clear()
@@ -72,12 +75,12 @@ Module Harness
     Private fedForm As Form
     Private fedKey As Keys
 
-    ' Logs the student on at the quickest speed, ticks the given activities and plays them, looping
+    ' Logs the student on at a quick speed, ticks the given activities and plays them, looping
     ' or once, with a mouse click on the form (or the given key) every tenth of a second.
     Public Sub Play(ByVal form As toys.Form1, ByVal student As String, ByVal key As Keys, ByVal looping As Boolean, ByVal ParamArray activities As Integer())
         ClickOn(form.PicStart)
         form.ListLogon.Text = student
-        toys.Settings.setKillCycles = 1
+        toys.Settings.setKillCycles = 50000
         For i = 0 To 11
             form.CheckActivity.SetItemChecked(i, activities.Contains(i))
         Next
