@@ -809,6 +809,9 @@ Partial Public Class Form1
 
     Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim mouse_up As Boolean
+        ' Windows takes the focus from a control that is hidden, Mono leaves it there (Start Playing
+        ' keeps it during a session, and Space would click it), so such a control gets no key.
+        If ActiveControl IsNot Nothing AndAlso Not ActiveControl.Visible Then e.Handled = True
         If e.KeyCode = Keys.Enter Then
             ' A held key repeats its KeyDown, so only the first one after a KeyUp is a press. It is
             ' judged as a mouse press, without touching the mouse's own up_clicked.
@@ -830,6 +833,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
+        If ActiveControl IsNot Nothing AndAlso Not ActiveControl.Visible Then e.Handled = True
         If e.KeyCode = Keys.Enter Then
             up_pressed = True
         End If

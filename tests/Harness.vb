@@ -74,6 +74,10 @@ Module Harness
     Private WithEvents feeder As New Timer With {.Interval = 100}
     Private fedForm As Form
     Private fedKey As Keys
+    ' Keys typed one a tick, then Esc, when a test sets them; each is posted, as the keyboard's
+    ' messages are, so that what it starts does not hold the timer. A mouse click on Start
+    ' Playing leaves it the focus.
+    Public Typed As Queue(Of Keys)
 
     ' Logs the student on at a quick speed, ticks the given activities and plays them, looping
     ' or once, with a mouse click on the form (or the given key) every tenth of a second.
@@ -90,6 +94,7 @@ Module Harness
         fedForm = form
         fedKey = key
         feeder.Enabled = True
+        form.ButtonStartActivities.Focus()
         form.ButtonStartActivities.PerformClick()
         feeder.Enabled = False
     End Sub
@@ -99,6 +104,11 @@ Module Harness
     End Sub
 
     Private Sub feeder_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles feeder.Tick
+        If Typed IsNot Nothing Then
+            Dim key = If(Typed.Count > 0, Typed.Dequeue(), Keys.Escape)
+            fedForm.BeginInvoke(Sub() TypeKey(fedForm, key))
+            Exit Sub
+        End If
         If fedKey <> Keys.None Then
             Press(fedForm, fedKey)
             Exit Sub
@@ -111,6 +121,20 @@ Module Harness
     Public Sub Press(ByVal form As Form, ByVal key As Keys)
         KeyDown(form, key)
         KeyUp(form, key)
+    End Sub
+
+    ' Types a key as the keyboard does while a toy runs: the toys' DoEvents loops hand its
+    ' messages to the window of the control that has the focus, and the form sees them first
+    ' through its key preview.
+    Public Sub TypeKey(ByVal form As Form, ByVal key As Keys)
+        Dim target As Control = form
+        Do While target.Controls.Cast(Of Control).Any(Function(c) c.ContainsFocus)
+            target = target.Controls.Cast(Of Control).First(Function(c) c.ContainsFocus)
+        Loop
+        For Each message In {&H100, &H101}
+            Dim m = Windows.Forms.Message.Create(target.Handle, message, New IntPtr(key), IntPtr.Zero)
+            GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {m})
+        Next
     End Sub
 
     Public Sub KeyDown(ByVal form As Form, ByVal key As Keys)

@@ -43,4 +43,30 @@ Public Class KeyTests
         form.Close()
     End Sub
 
+    <Fact>
+    Public Sub KeysTypedDuringASessionReachOnlyTheFormInOneAndTwoSwitchMode()
+        ' Start Playing keeps the focus that the mouse gave it; Space released on it must not
+        ' start a second session inside the first.
+        Dim form = StartForm()
+        Dim id = AddStudent(form, "Ann")
+        Dim stats = toys.appPath & "stats_" & id & "_student.csv"
+        For Each switches In {1, 2}
+            ClickOn(form.PicOptions)
+            form.TabControl1.SelectedTab = form.TabPage6
+            form.RadioOneSwitch.Checked = switches = 1
+            form.RadioTwoSwitches.Checked = switches = 2
+            form.ButtonSaveSwitchFunc.PerformClick()
+            File.Delete(stats)
+            Typed = New Queue(Of Keys)(Enumerable.Repeat(Keys.Enter, 20).Append(Keys.Space).Concat(Enumerable.Repeat(Keys.Enter, 20)))
+            Play(form, "Ann", Keys.None, False, 6, 7)
+            Typed = Nothing
+            Assert.Equal(switches, toys.Settings.setStudentSwitches)
+            Dim csv = File.ReadAllLines(stats)
+            Assert.Equal(7, csv.Length)
+            Assert.Equal(" 2", csv.Last().Split(","c)(2))
+        Next
+        RemoveStudents()
+        form.Close()
+    End Sub
+
 End Class
