@@ -57,7 +57,7 @@ Public Class KeyTests
             form.RadioTwoSwitches.Checked = switches = 2
             form.ButtonSaveSwitchFunc.PerformClick()
             File.Delete(stats)
-            Typed = New Queue(Of Keys)(Enumerable.Repeat(Keys.Enter, 20).Append(Keys.Space).Concat(Enumerable.Repeat(Keys.Enter, 20)))
+            Typed = New Queue(Of Keys)(Enumerable.Repeat(Keys.Enter, 20).Append(Keys.Space).Concat(Enumerable.Repeat(Keys.Enter, 50)))
             Play(form, "Ann", Keys.None, False, 6, 7)
             Typed = Nothing
             Assert.Equal(switches, toys.Settings.setStudentSwitches)
