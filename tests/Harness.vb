@@ -65,6 +65,11 @@ Module Harness
         Next
     End Sub
 
+    ' The path of a student's statistics file with the given extension.
+    Public Function Stats(ByVal id As Integer, ByVal extension As String) As String
+        Return toys.appPath & "stats_" & id & "_student." & extension
+    End Function
+
     ' Clicks a control through its own Click event, as a mouse click does.
     Public Sub ClickOn(ByVal target As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty})

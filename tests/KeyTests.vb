@@ -49,19 +49,19 @@ Public Class KeyTests
         ' start a second session inside the first.
         Dim form = StartForm()
         Dim id = AddStudent(form, "Ann")
-        Dim stats = toys.appPath & "stats_" & id & "_student.csv"
+        Dim csvFile = Stats(id, "csv")
         For Each switches In {1, 2}
             ClickOn(form.PicOptions)
             form.TabControl1.SelectedTab = form.TabPage6
             form.RadioOneSwitch.Checked = switches = 1
             form.RadioTwoSwitches.Checked = switches = 2
             form.ButtonSaveSwitchFunc.PerformClick()
-            File.Delete(stats)
+            File.Delete(csvFile)
             Typed = New Queue(Of Keys)(Enumerable.Repeat(Keys.Enter, 20).Append(Keys.Space).Concat(Enumerable.Repeat(Keys.Enter, 50)))
             Play(form, "Ann", Keys.None, False, 6, 7)
             Typed = Nothing
             Assert.Equal(switches, toys.Settings.setStudentSwitches)
-            Dim csv = File.ReadAllLines(stats)
+            Dim csv = File.ReadAllLines(csvFile)
             Assert.Equal(7, csv.Length)
             Assert.Equal(" 2", csv.Last().Split(","c)(2))
         Next

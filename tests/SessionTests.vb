@@ -8,10 +8,6 @@ Public Class SessionTests
         form.Close()
     End Sub
 
-    Private Function Stats(ByVal id As Integer, ByVal extension As String) As String
-        Return toys.appPath & "stats_" & id & "_student." & extension
-    End Function
-
     <Fact>
     Public Sub StartPlayingWithNothingTickedIsRefused()
         ClickOn(form.PicStart)
