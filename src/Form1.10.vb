@@ -110,9 +110,9 @@ Partial Public Class Form1
         ' activityDuration is computed here from the two timestamps set by the activity code
         ' rather than being passed in.
         activityDuration = activityEndTime - activityStartTime
-        ' Splits the duration into whole minutes and leftover seconds: 135.4 total seconds gives
-        ' Int(135.4 / 60) = 2 minutes and CInt(135.4 Mod 60) = CInt(15.4) = 15 seconds.
-        Dim seconds As Integer = CInt(activityDuration.TotalSeconds Mod 60)
+        ' Splits the duration into whole minutes and leftover seconds: 179.6 total seconds gives
+        ' Int(179.6 / 60) = 2 minutes and Int(179.6 Mod 60) = Int(59.6) = 59 seconds.
+        Dim seconds As Integer = CInt(Int(activityDuration.TotalSeconds Mod 60))
         Dim minutes As Integer = CInt(Int(activityDuration.TotalSeconds / 60))
         mainsw.WriteLine("Session Duration = " + Str(minutes) + " minutes and " + Str(seconds) + " seconds")
         mainsw.WriteLine("Number of Activities Played With =  " + Str(globvars.statsNumToys))
@@ -443,7 +443,7 @@ Partial Public Class Form1
 
         ' Shell returns at once without waiting while explorer opens the user guide page stored in
         ' appPath.
-        Shell("explorer " + globvars.appPath + "aobj_user_guide.htm", AppWinStyle.NormalFocus)
+        Shell("explorer """ + globvars.appPath + "aobj_user_guide.htm""", AppWinStyle.NormalFocus)
 
     End Sub
 
@@ -490,7 +490,9 @@ Partial Public Class Form1
         ofd.ShowDialog()
         filename = ofd.FileName
         If filename <> "" Then
-            ' Image.FromFile keeps the picture file open for as long as the image is in use.
+            ' Image.FromFile keeps the picture file open for as long as the image is in use, so the
+            ' picture it replaces is disposed first.
+            If PicPromptImage6.Image IsNot Nothing Then PicPromptImage6.Image.Dispose()
             PicPromptImage6.Image = System.Drawing.Image.FromFile(filename)
             ' Restores the label from the saved setSwitchInterval, dropping any plus or minus
             ' changes not yet saved.
@@ -586,6 +588,7 @@ Partial Public Class Form1
     Private Sub Button7_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         ' Clears the custom picture and selects the first prompt picture on screen.
         ' setSwitchImageNumber and the saved options change only when Button5_Click_1 runs.
+        If PicPromptImage6.Image IsNot Nothing Then PicPromptImage6.Image.Dispose()
         PicPromptImage6.Image = Nothing
         customSwitchImageFileName = ""
         RadioButton1.Checked = True

@@ -458,6 +458,8 @@ toy_over:
         XyGripperMoveSound = Nothing
         XyGripperDropSound.Dispose()
         XyGripperDropSound = Nothing
+        ' An Esc during a round leaves that bar's note player to release here.
+        If snd IsNot Nothing Then snd.Dispose()
 
         ' Set on both exits, including an early Esc.
         activityStatus = "Finished the activity"

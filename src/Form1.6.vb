@@ -5,25 +5,17 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Sets up and saves a new student profile. It loads the default speed from the first line of
-    ''' aobj_initial_speed.txt and turns background music on (1) before the name is checked, so
-    ''' these shared defaults are changed even when the add is refused. A non-numeric line gives Val
-    ''' a value of 0.
+    ''' Sets up and saves a new student profile. Once the name is accepted, it loads the default
+    ''' speed from the first line of aobj_initial_speed.txt and turns background music on (1), so a
+    ''' refused add leaves the current student's settings as they were. A non-numeric line gives
+    ''' Val a value of 0.
     ''' </summary>
     Private Sub ButtonAddStudent_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ButtonAddStudent.Click
         Dim myline As String
 
-        Dim reader As New StreamReader(appPath & "aobj_initial_speed.txt")
-        myline = reader.ReadLine()
-        setKillCycles = Val(myline)
-        reader.Close()
-        changeKillCycle = setKillCycles
-        setBackgroundMusic = 1
-
         ' Spaces are trimmed from both ends first, so a name made only of spaces counts as empty
         ' and a padded name is tested for duplicates in its trimmed form.
         TextAddStudent.Text = LTrim(RTrim(TextAddStudent.Text))
-        setStudentName = TextAddStudent.Text
         If Len(TextAddStudent.Text) = 0 Then
             MsgBox("Please enter a student name", MsgBoxStyle.OkOnly, "Cause and Effect Factory")
             Exit Sub
@@ -32,6 +24,15 @@ Partial Public Class Form1
             MsgBox("Student already exists", MsgBoxStyle.OkOnly, "Cause and Effect Factory")
             Exit Sub
         End If
+        setStudentName = TextAddStudent.Text
+
+        Dim reader As New StreamReader(appPath & "aobj_initial_speed.txt")
+        myline = reader.ReadLine()
+        setKillCycles = Val(myline)
+        reader.Close()
+        changeKillCycle = setKillCycles
+        setBackgroundMusic = 1
+
         Dim idx As Integer
         Dim fileName As String
         ' Student ids start at 1111, and the loop takes the first number that has no options file.
@@ -316,6 +317,7 @@ Partial Public Class Form1
         ' Image 6 is the custom image. If its file is missing, a saved choice of 6 falls back to
         ' image 1, so no button points at an image that cannot be shown.
         If File.Exists(customSwitchImageFileName) Then
+            If PicPromptImage6.Image IsNot Nothing Then PicPromptImage6.Image.Dispose()
             PicPromptImage6.Image = System.Drawing.Image.FromFile(customSwitchImageFileName)
         Else
             If setSwitchImageNumber = 6 Then
@@ -397,6 +399,7 @@ Partial Public Class Form1
         System.Windows.Forms.Application.DoEvents()
 
         tObject.Dispose()
+        g.Dispose()
 
     End Sub
 
@@ -419,6 +422,7 @@ Partial Public Class Form1
         System.Windows.Forms.Application.DoEvents()
 
         tObject.Dispose()
+        g.Dispose()
     End Sub
 
 #Region "DX Sound Manager"
@@ -834,5 +838,6 @@ Partial Public Class Form1
         Next
 
         mypic.Dispose()
+        g.Dispose()
     End Sub
 End Class

@@ -90,6 +90,7 @@ Partial Public Class Form1
             Next i1
         End If
         obj_Bitmap.Dispose()
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -105,6 +106,7 @@ Partial Public Class Form1
         obj_Bitmap.SetResolution(96, 96)
         g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
         obj_Bitmap.Dispose()
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -129,6 +131,7 @@ Partial Public Class Form1
         End If
 
         If pressed_esc = True Then
+            g.Dispose()
             Exit Sub
         End If
 
@@ -200,6 +203,7 @@ Partial Public Class Form1
             ' form width.
             kill_time(globvars.curtainKillCycles / 2, 1)
         Next i3
+        pen_line.dispose()
         '//  Drop curtain on screen
         pen_line = New Pen(Color.FromArgb(255, 0, 0, 0), 1)
         ' Second sweep: opaque black vertical lines travel back from the centre to the edges,
@@ -269,11 +273,11 @@ Partial Public Class Form1
             '//  First traverse RIGHT the image's WIDTH, covering it with "black"
             For i1 As Integer = 1 To parm_JLSgraphic.width
                 ' The image moves right and narrows, keeping its right edge fixed; the black
-                ' column sits at i1 measured from the form's left edge.
+                ' column covers the one it has just left, at x + i1 - 1.
                 g.DrawImage(obj_Bitmap, _
                             parm_JLSgraphic.x + (i1), parm_JLSgraphic.y, parm_JLSgraphic.width - i1, parm_JLSgraphic.height)
                 '//  Draw a 1px vertical black rectangle at the leading edge of the image being swung
-                g.FillRectangle(sb_black, i1, parm_JLSgraphic.y, 1, parm_JLSgraphic.height)
+                g.FillRectangle(sb_black, parm_JLSgraphic.x + i1 - 1, parm_JLSgraphic.y, 1, parm_JLSgraphic.height)
                 kill_time(parm_killtime, 1)
             Next i1
         End If

@@ -39,7 +39,7 @@ Partial Public Class Form1
         If (parm_direction = "DOWN") Then
             For j = parm_JLSgraphic.Height To 1 Step -1
                 g.DrawImage(m_bmp, parm_JLSgraphic.X, parm_JLSgraphic.Y + j, parm_JLSgraphic.Width, parm_JLSgraphic.Height - j)
-                g.FillRectangle(Brushes.Black, parm_JLSgraphic.X, parm_JLSgraphic.Height + j, parm_JLSgraphic.Width, 1)
+                g.FillRectangle(Brushes.Black, parm_JLSgraphic.X, parm_JLSgraphic.Y + j - 1, parm_JLSgraphic.Width, 1)
                 kill_time(parm_killtime, 1)
             Next
         End If
@@ -47,7 +47,7 @@ Partial Public Class Form1
         If (parm_direction = "RIGHT") Then
             For i = parm_JLSgraphic.Width To 1 Step -1
                 g.DrawImage(m_bmp, parm_JLSgraphic.X + i, parm_JLSgraphic.Y, parm_JLSgraphic.Width - i, parm_JLSgraphic.Height)
-                g.FillRectangle(Brushes.Black, i, parm_JLSgraphic.Y, 1, parm_JLSgraphic.Height)
+                g.FillRectangle(Brushes.Black, parm_JLSgraphic.X + i - 1, parm_JLSgraphic.Y, 1, parm_JLSgraphic.Height)
                 kill_time(parm_killtime, 1)
             Next
         End If
@@ -173,6 +173,7 @@ Partial Public Class Form1
     Private Sub init_PBsprite(ByRef parm_PB As PictureBox, ByRef parm_JLSsprite As JLSsprite, ByVal parm_filename As String, ByVal parm_startingFrame As Integer, ByVal parm_x As Integer, ByVal parm_y As Integer, ByVal parm_numframes As Integer, ByVal parm_extension As String)
 
         With parm_PB
+            If .Image IsNot Nothing Then .Image.Dispose()
             .Image = Image.FromFile(parm_filename & "_" & LTrim(RTrim(Str(parm_startingFrame))) & "." & parm_extension)
         End With
 

@@ -392,7 +392,8 @@ Partial Public Class Form1
             End If
 
             ' Image.FromFile keeps the frame's file open while the Image is in use, and the image
-            ' is handed to the box rather than disposed here.
+            ' is handed to the box, so the frame it replaces is disposed first.
+            If parm_pb.Image IsNot Nothing Then parm_pb.Image.Dispose()
             parm_pb.Image = Image.FromFile(parm_JLSsprite.filename & "_" & LTrim(RTrim(CStr((parm_JLSsprite.currentFrame)))) & "." & parm_JLSsprite.extension)
             Application.DoEvents()
             ' Timer pacing follows the same rule here: the interval must be at least 1, and
@@ -741,9 +742,9 @@ Partial Public Class Form1
             pressed_esc = False
             clearPicBoxes()
             FrameLogon.Visible = True
-            g.Dispose()
-            g = Nothing
         End If
+        g.Dispose()
+        g = Nothing
 
     End Sub
 End Class

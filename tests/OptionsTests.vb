@@ -54,6 +54,17 @@ Public Class OptionsTests
         Assert.Equal(shown + 2, Harness.Dialogs.Count)
         Assert.False(File.Exists(toys.appPath & "student_1114_options.lgn"))
         Assert.Equal(3, form.studentlist.Items.Count)
+
+        ' A refused name leaves the current student's name and options as they were.
+        form.studentlist.Text = "Sam"
+        form.TabControl1.SelectedTab = form.TabPage2
+        form.RadioBackgroundMusicOFF.Checked = True
+        form.ButtonSaveScan.PerformClick()
+        AddStudent("pat")
+        form.TabControl1.SelectedTab = form.TabPage6
+        form.ButtonSaveSwitchFunc.PerformClick()
+        Assert.Equal("Sam", OptionsFile(1113)(0))
+        Assert.Equal(" 2", OptionsFile(1113)(3))
     End Sub
 
     <Fact>
