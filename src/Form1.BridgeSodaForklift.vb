@@ -362,8 +362,8 @@ FinishToy:
         Call initPressesInfo(8)
         Dim picCan2 As toys.Form1.JLSgraphic
         For x = 1 To 4
-            ' With setBackgroundMusic = 1 the music is started again at the top of each can.
-            If setBackgroundMusic = 1 Then soundBackground.Play()
+            ' With BACKGROUND_MUSIC_ON the music is started again at the top of each can.
+            If setBackgroundMusic = BACKGROUND_MUSIC_ON Then soundBackground.Play()
 
             Call ActivateSwitchPrompt()
             While True
@@ -607,7 +607,7 @@ FinishToy:
                 Call init_JLSgraphic(picBin, strBoxName(x), 0, 0, "", "HIDE")
                 picBin.X = (picBin.Width * -1)
                 picBin.Y = picConveyerBelt.Y - picBin.Height
-                If setBackgroundMusic = 1 Then soundBackground.Play()
+                If setBackgroundMusic = BACKGROUND_MUSIC_ON Then soundBackground.Play()
                 Call ActivateSwitchPrompt()
                 While True
                     Application.DoEvents()

@@ -17,10 +17,10 @@ Partial Public Class Form1
         Dim j As Integer
         Const num_jelly_beans As Integer = 4
         Dim jelly_dispenser As New JLSgraphic
-        ' Arrays are sized 4 so indices 1 to 4 can be used; index 0 is never filled.
-        Dim jelly_bean(4) As JLSgraphic
-        Dim jelly_bean_file(4) As String
-        Dim jelly_pos(4) As Integer
+        ' Arrays are sized num_jelly_beans so indices 1 to 4 can be used; index 0 is never filled.
+        Dim jelly_bean(num_jelly_beans) As JLSgraphic
+        Dim jelly_bean_file(num_jelly_beans) As String
+        Dim jelly_pos(num_jelly_beans) As Integer
         Dim g As System.Drawing.Graphics
         Dim background_music As Microsoft.DirectX.AudioVideoPlayback.Audio
         Dim conveyer_belt As New JLSgraphic
@@ -740,7 +740,7 @@ Wind_Down:
             musicNum = 1
         End If
 
-        If setBackgroundMusic = 1 Then
+        If setBackgroundMusic = BACKGROUND_MUSIC_ON Then
             ' Str puts a leading space before a positive number, and the trims take it off, so a
             ' songArray value of 7 gives background_music_7.mp3.
             DXBackground = New Microsoft.DirectX.AudioVideoPlayback.Audio(appPath & "background_music_" & LTrim(RTrim(Str(songArray(musicNum)))) & ".mp3")

@@ -31,7 +31,7 @@ Partial Public Class Form1
         setKillCycles = Val(myline)
         reader.Close()
         changeKillCycle = setKillCycles
-        setBackgroundMusic = 1
+        setBackgroundMusic = BACKGROUND_MUSIC_ON
 
         Dim idx As Integer
         Dim fileName As String
@@ -172,9 +172,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub ButtonSaveScan_Click(ByVal Sender As Object, ByVal e As System.EventArgs) Handles ButtonSaveScan.Click
         If RadioBackgroundMusicON.Checked Then
-            setBackgroundMusic = 1
+            setBackgroundMusic = BACKGROUND_MUSIC_ON
         Else
-            setBackgroundMusic = 2
+            setBackgroundMusic = BACKGROUND_MUSIC_OFF
         End If
 
         write_student_options(setStudentId)
@@ -244,7 +244,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub populate_screen_options(ByVal parm_studentName As String)
         read_student_options(parm_studentName)
-        If setBackgroundMusic = 1 Then
+        If setBackgroundMusic = BACKGROUND_MUSIC_ON Then
             RadioBackgroundMusicON.Checked = True
         Else
             RadioBackgroundMusicOFF.Checked = True

@@ -425,7 +425,7 @@ Partial Public Class Form1
 
         ' These globals and changeKillCycle are set on every click, before validation, so they are
         ' in place when write_student_options runs.
-        setBackgroundMusic = 1
+        setBackgroundMusic = BACKGROUND_MUSIC_ON
         setKillCycles = 102400
         changeKillCycle = 102400
 
