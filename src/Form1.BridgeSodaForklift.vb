@@ -15,7 +15,7 @@ Partial Public Class Form1
         Dim strCPath(), strCRestingPath(), strCRunningPath() As String
         Dim lngWidthLess(8), lngWidthStart(8) As Integer 'element 0 should never be used
         Dim cCar As Integer
-        Dim x, z As Integer
+        Dim z As Integer
 
         ' ReDim to 3 gives indices 0 to 3; only 1 to 3 are filled and the car loop reads only
         ' those.
@@ -286,7 +286,7 @@ FinishToy:
         Dim lngMove(4) As Integer
         Dim aryCName(4) As String
         Dim picCan, picGripper, picStackCoke, picStackSprite As toys.Form1.JLSgraphic
-        Dim x, y As Integer
+        Dim x As Integer
         Dim soundBackground As Microsoft.DirectX.AudioVideoPlayback.Audio
         Dim Canvas As System.Drawing.Graphics
 
@@ -507,7 +507,7 @@ FinishToy:
         ' Only indices 1 and 2 are used; ledge x receives carton x.
         Dim picLedge(2) As toys.Form1.JLSgraphic
         Dim strBoxName() As String
-        Dim x, rounds, y As Integer
+        Dim x, rounds As Integer
         Dim soundBackground As Microsoft.DirectX.AudioVideoPlayback.Audio
         Dim Canvas As System.Drawing.Graphics
 

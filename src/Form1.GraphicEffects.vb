@@ -19,7 +19,6 @@ Partial Public Class Form1
                                ByVal parm_shake_iterations As Integer, _
                                ByVal parm_wobble As Integer, _
                                ByVal parm_killtime As Double)
-        Dim i As Integer
         Dim g As Graphics
         Dim obj_Bitmap As Bitmap
 
@@ -237,7 +236,6 @@ Partial Public Class Form1
     Private Sub swing_JLSgraphic(ByRef parm_JLSgraphic As JLSgraphic, _
                                ByVal parm_direction As String, _
                                ByVal parm_killtime As Double)
-        Dim i As Integer
         Dim g As Graphics
         Dim obj_Bitmap As Bitmap
         Dim sb_black As SolidBrush

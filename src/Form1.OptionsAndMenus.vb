@@ -347,7 +347,6 @@ Partial Public Class Form1
     ''' slower slide. At 1000 the whole run makes about 451,000 empty loop passes.
     ''' </summary>
     Private Sub move_calibration_object()
-        Dim i As Integer
         Dim xx, yy As Integer
         Dim j As Double
         Dim g As Graphics

@@ -531,7 +531,6 @@ Partial Public Class Form1
 
         Dim g As Graphics
 
-        Dim newtext As String
         Dim i As Integer
 
         Dim infile As System.IO.StreamReader
@@ -550,7 +549,7 @@ Partial Public Class Form1
         g = CreateGraphics()
         g.Clear(Color.Black)
         For tempcount = 0 To CheckActivity.Items.Count - 1
-            itemState = CType(CheckActivity.GetItemCheckState(tempcount), CheckState)
+            itemState = CheckActivity.GetItemCheckState(tempcount)
             If itemState = CheckState.Checked Then
                 atleastonechecked = True
             End If
@@ -559,7 +558,6 @@ Partial Public Class Form1
         If Not atleastonechecked Then
             MsgBox("Please check off at least one activity", MsgBoxStyle.DefaultButton1, "Cause and Effect Factory")
         Else
-            newtext = ""
 
             FrameLogon.Visible = False
 
@@ -591,7 +589,7 @@ Partial Public Class Form1
                     ' skipped entirely, with no highlight or save.
                     For i = activityIndex To CheckActivity.Items.Count - 1
 
-                        itemState = CType(CheckActivity.GetItemCheckState(i), CheckState)
+                        itemState = CheckActivity.GetItemCheckState(i)
                         If itemState = CheckState.Checked Then
                             playWithToyAgain = True
                             ' Each index matches exactly one of the If blocks below, and indices

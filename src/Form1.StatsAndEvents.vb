@@ -636,10 +636,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim idx As Integer
-        idx = TabControl1.SelectedIndex
         ' Index 2 is the third tab, and selecting it calls show_calibration_object.
-        If idx = 2 Then
+        If TabControl1.SelectedIndex = 2 Then
             show_calibration_object()
         End If
     End Sub
@@ -742,7 +740,6 @@ Partial Public Class Form1
         Dim ofd As New OpenFileDialog
         Dim filename As String
         Dim audiofilename As String
-        Dim oldfilename As String
         ofd.Filter = "Wave files (*.wav)|*.wav"
         ofd.ShowDialog()
         filename = ofd.FileName

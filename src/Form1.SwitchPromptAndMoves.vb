@@ -538,7 +538,6 @@ Partial Public Class Form1
         Dim m_bmp As Bitmap
         Dim bmp_dn As Bitmap
         Dim bmp_r As Bitmap
-        Dim bmp_l As Bitmap
         Dim bmp_u As Bitmap
 
         g = Me.CreateGraphics

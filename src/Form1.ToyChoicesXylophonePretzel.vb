@@ -51,7 +51,7 @@ Partial Public Class Form1
     ''' whole so its folder is not lost.
     ''' </summary>
     Private Function stripAppPath(ByVal parm_filename As String) As String
-        Dim i, j As Integer
+        Dim i As Integer
         Dim found_it As Boolean
         Dim outstring As String
 
@@ -153,7 +153,6 @@ Partial Public Class Form1
     ''' of the starting activity.
     ''' </summary>
     Public Sub Populate_Toy_Choices(ByVal parm_setstudentid As Integer)
-        Dim setstring As String
         Dim i As Integer
         Dim filename As String, linein As String, tmp As Integer
         Dim fp As IO.StreamReader
@@ -200,7 +199,6 @@ Partial Public Class Form1
     ''' starting activity text.
     ''' </summary>
     Public Sub Save_Toy_Choices(ByVal parm_setstudentid As Integer)
-        Dim setstring As String
         Dim i As Integer
         Dim filename As String
         Dim fp As IO.FileStream
@@ -251,19 +249,14 @@ Partial Public Class Form1
         Dim xy_files(5) As String
         Dim xy_px(5) As Integer
         Dim xy_sounds(5) As String
-        Dim no_sound As System.Media.SoundPlayer
         Dim music_change As Audio
 
         Dim gripper As JLSgraphic
-        Dim GripperU As JLSgraphic
         Dim XyGripperMoveSound As System.Media.SoundPlayer
         Dim XyGripperDropSound As System.Media.SoundPlayer
         Dim bar As JLSgraphic
 
-        Dim showgripper As Boolean
         Dim g As System.Drawing.Graphics
-        Dim loopcounter As Integer
-        Dim linputs As String
         Dim snd As System.Media.SoundPlayer
         Dim n As Integer
 
@@ -478,25 +471,19 @@ toy_over:
         Dim pretzel_dropper As JLSgraphic = Nothing
         Dim pretzel_gripper As JLSgraphic = Nothing
 
-        Dim j As Integer
-        Dim linputs As String
         Dim dough As JLSgraphic
         Dim dropcount As Integer
 
         Dim g As System.Drawing.Graphics
-        Dim showgripper As Boolean
         Dim music_change As Audio
 
         Dim dropperDownSound As System.Media.SoundPlayer
         Dim waveDropperDownSound As System.Media.SoundPlayer
 
 
-        Dim waitloop As Integer
         Dim snd As System.Media.SoundPlayer
         Dim gripperGrabSound As System.Media.SoundPlayer
         Dim dropperUpSound As System.Media.SoundPlayer
-        Dim gripperMoveSound As System.Media.SoundPlayer
-        Dim gripperDropSound As System.Media.SoundPlayer
 
         '*****************************************
         'activity 5 - pretzel oven

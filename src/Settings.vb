@@ -56,19 +56,14 @@ Module Settings
         Dim aryFi1 As IO.FileInfo() = di.GetFiles("student_*_options.lgn")
         Dim fi1 As IO.FileInfo
         Dim temp As String
-        Dim x As Integer
-        Dim studentIdValue As Integer
-        Dim stfilename As String
 
         ' Stops at the first match, so if two files share a name, the result depends on the order
         ' GetFiles returns them in.
         For Each fi1 In aryFi1
 
 
-            stfilename = fi1.FullName
-
             Dim f1 As StreamReader
-            f1 = New StreamReader(stfilename)
+            f1 = New StreamReader(fi1.FullName)
 
             temp = f1.ReadLine
             setStudentName = temp
@@ -77,11 +72,8 @@ Module Settings
                 temp = f1.ReadLine
                 ' Val reads the leading number and gives 0 for text it cannot parse, so a blank id
                 ' line yields 0.
-                x = CInt(Val(temp))
-                studentIdValue = x
+                Student_id = CInt(Val(temp))
                 f1.Close()
-
-                Student_id = studentIdValue
 
                 Exit For
             End If
@@ -134,7 +126,7 @@ Public Sub read_student_options(ByVal parm_studentName As String)
             setSwitchImageNumber = CInt(temp)
 
             temp = f1.ReadLine
-            customSwitchImageFileName = CStr(temp)  'read and save, so as not to clobber setSwitchImageFileName which can be blank
+            customSwitchImageFileName = temp  'read and save, so as not to clobber setSwitchImageFileName which can be blank
 
             temp = f1.ReadLine
             setSwitchInterval = CInt(temp)
