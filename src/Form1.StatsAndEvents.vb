@@ -66,7 +66,7 @@ Partial Public Class Form1
 
         ' Write all stats for current session to stats data file
         Dim currEntry As String
-        Dim append As Object
+        Dim file_mode As Object
         Dim write_header As Boolean
         Dim mainstream As System.IO.FileStream
         Dim mainsw As System.IO.StreamWriter
@@ -79,15 +79,15 @@ Partial Public Class Form1
         ' The FileMode is kept in an Object, and the header is written only when the file is new,
         ' so every later session adds its record under the first header.
         If System.IO.File.Exists(mainpath) Then
-            append = FileMode.Append
+            file_mode = FileMode.Append
             write_header = False
         Else
-            append = FileMode.Create
+            file_mode = FileMode.Create
             write_header = True
         End If
         ' FileMode.Append is accepted only together with FileAccess.Write, which both branches
         ' use.
-        mainstream = New FileStream(mainpath, append, FileAccess.Write, FileShare.Write)
+        mainstream = New FileStream(mainpath, file_mode, FileAccess.Write, FileShare.Write)
         mainsw = New StreamWriter(mainstream)
 
         ' Write documentation header at top on file
@@ -136,13 +136,13 @@ Partial Public Class Form1
         ' Same name as the text log but with .csv. Button10_Click opens this exact path.
         csvpath = globvars.appPath + "stats_" + LTrim(RTrim(Str(setStudentId))) + "_student.csv"
         If System.IO.File.Exists(csvpath) Then
-            append = FileMode.Append
+            file_mode = FileMode.Append
             write_header = False
         Else
-            append = FileMode.Create
+            file_mode = FileMode.Create
             write_header = True
         End If
-        csvstream = New FileStream(csvpath, append, FileAccess.Write, FileShare.Write)
+        csvstream = New FileStream(csvpath, file_mode, FileAccess.Write, FileShare.Write)
         csvsw = New StreamWriter(csvstream)
 
         If write_header Then
@@ -465,11 +465,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub RadioBackgroundMusic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBackgroundMusicON.CheckedChanged
+    Private Sub RadioBackgroundMusicON_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBackgroundMusicON.CheckedChanged
 
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBackgroundMusicOFF.CheckedChanged
+    Private Sub RadioBackgroundMusicOFF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBackgroundMusicOFF.CheckedChanged
 
     End Sub
 
@@ -610,7 +610,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub RadioButton7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMenuLoop.CheckedChanged
+    Private Sub RadioMenuLoop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioMenuLoop.CheckedChanged
 
         ' The two menu-loop radio buttons set menuLooping directly, with no save step.
         menuLooping = True
@@ -843,7 +843,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub RadioTwoSwitchNoLoop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioTwoSwitches.CheckedChanged
+    Private Sub RadioTwoSwitches_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioTwoSwitches.CheckedChanged
 
     End Sub
 

@@ -20,7 +20,7 @@ Partial Public Class Form1
     ''' </summary>
     Public changeKillCycle As Double
     Public stopSpeedTest As Boolean
-    Public gloabl_ii As Integer
+    Public global_ii As Integer
     Public Show_Next_Frame As Boolean
 
     ''' <summary>

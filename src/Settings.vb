@@ -175,8 +175,8 @@ End Sub
         End If
         'create new student_options.lgn
 
-        Dim streamWriter1 As FileStream = New FileStream(fn_optionsfile, FileMode.CreateNew, FileAccess.Write, FileShare.Write)
-        Dim f1 As StreamWriter = New StreamWriter(streamWriter1)
+        Dim optionsStream As FileStream = New FileStream(fn_optionsfile, FileMode.CreateNew, FileAccess.Write, FileShare.Write)
+        Dim f1 As StreamWriter = New StreamWriter(optionsStream)
 
         f1.WriteLine(setStudentName)
         f1.WriteLine(Str(parm_student_id))
@@ -198,7 +198,7 @@ End Sub
         ' reaches the file.
         f1.Flush()
         f1.Close()
-        streamWriter1.Close()
+        optionsStream.Close()
 
     End Sub
 
