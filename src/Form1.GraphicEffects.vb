@@ -3,7 +3,7 @@ Imports System.IO.Ports
 Imports System.Data.SqlTypes
 Imports Microsoft.DirectX.DirectInput
 Imports Microsoft.DirectX.AudioVideoPlayback
-Imports system.drawing.text
+Imports System.Drawing.Text
 Imports System.Runtime.CompilerServices
 Imports System.Runtime.InteropServices
 
@@ -22,7 +22,7 @@ Partial Public Class Form1
         Dim g As Graphics
         Dim obj_Bitmap As Bitmap
 
-        g = createGraphics()
+        g = CreateGraphics()
         obj_Bitmap = Bitmap.FromFile(parm_JLSgraphic.filename)
         obj_Bitmap.SetResolution(96, 96)
 
@@ -33,13 +33,13 @@ Partial Public Class Form1
             ' 12 frames and 12 kill_time pauses.
             For i1 As Integer = 1 To parm_shake_iterations
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.x = parm_JLSgraphic.x + 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.X = parm_JLSgraphic.X + 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.x = parm_JLSgraphic.x - 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.X = parm_JLSgraphic.X - 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
             Next i1
@@ -48,13 +48,13 @@ Partial Public Class Form1
         If parm_direction = "LEFT" Then
             For i1 As Integer = 1 To parm_shake_iterations
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.x = parm_JLSgraphic.x - 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.X = parm_JLSgraphic.X - 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.x = parm_JLSgraphic.x + 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.X = parm_JLSgraphic.X + 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
             Next i1
@@ -63,13 +63,13 @@ Partial Public Class Form1
         If parm_direction = "UP" Then
             For i1 As Integer = 1 To parm_shake_iterations
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.y = parm_JLSgraphic.y - 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.Y = parm_JLSgraphic.Y - 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.y = parm_JLSgraphic.y + 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.Y = parm_JLSgraphic.Y + 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
             Next i1
@@ -77,13 +77,13 @@ Partial Public Class Form1
         If parm_direction = "DOWN" Then
             For i1 As Integer = 1 To parm_shake_iterations
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.y = parm_JLSgraphic.y + 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.Y = parm_JLSgraphic.Y + 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
                 For i2 As Integer = 1 To parm_wobble
-                    parm_JLSgraphic.y = parm_JLSgraphic.y - 1
-                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+                    parm_JLSgraphic.Y = parm_JLSgraphic.Y - 1
+                    g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
                     kill_time(parm_killtime, 1)
                 Next i2
             Next i1
@@ -100,10 +100,10 @@ Partial Public Class Form1
         Dim g As Graphics
         Dim obj_Bitmap As Bitmap
 
-        g = createGraphics()
+        g = CreateGraphics()
         obj_Bitmap = Bitmap.FromFile(parm_JLSgraphic.filename)
         obj_Bitmap.SetResolution(96, 96)
-        g.DrawImage(obj_Bitmap, parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height)
+        g.DrawImage(obj_Bitmap, parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height)
         obj_Bitmap.Dispose()
         g.Dispose()
     End Sub
@@ -120,7 +120,7 @@ Partial Public Class Form1
         Dim pen_line As Object
         Dim snd_next_toy_down As Audio
 
-        g = createGraphics()
+        g = CreateGraphics()
         playWithToyAgain = False
 
         ' The count happens before the escape check, so a toy ended with escape is still counted
@@ -148,13 +148,13 @@ Partial Public Class Form1
             End If
             clearPicBoxes()
             g.Clear(Color.Black)
-            ' The second call reads torberoScreen2.width and height to centre the picture, so this
+            ' The second call reads torberoScreen2.Width and height to centre the picture, so this
             ' first call at 0,0 with HIDE must fill them in first.
             init_JLSgraphic(torberoScreen2, rewardTextNames(currentReward), 0, 0, "", "HIDE")
             ' Centring example: a form 1024 wide and a picture 400 wide give x = (1024 - 400) / 2
             ' = 312.
-            init_JLSgraphic(torberoScreen2, rewardTextNames(currentReward), CInt(((Width - torberoScreen2.width) / 2)), _
-            CInt(((Height - torberoScreen2.height) / 2)), "", "")
+            init_JLSgraphic(torberoScreen2, rewardTextNames(currentReward), CInt(((Width - torberoScreen2.Width) / 2)), _
+            CInt(((Height - torberoScreen2.Height) / 2)), "", "")
             ' Set before Play so the wait loop below cannot see a stale False and skip the sound.
             DXRewardSound_is_playing = True
             'Loading and Playing the Sound
@@ -202,7 +202,7 @@ Partial Public Class Form1
             ' form width.
             kill_time(globvars.curtainKillCycles / 2, 1)
         Next i3
-        pen_line.dispose()
+        pen_line.Dispose()
         '//  Drop curtain on screen
         pen_line = New Pen(Color.FromArgb(255, 0, 0, 0), 1)
         ' Second sweep: opaque black vertical lines travel back from the centre to the edges,
@@ -217,7 +217,7 @@ Partial Public Class Form1
         g = Nothing
 
         ' pen_line is declared as Object, so this Dispose call is late-bound.
-        pen_line.dispose()
+        pen_line.Dispose()
         pen_line = Nothing
 
         aud.Stop()
@@ -240,53 +240,53 @@ Partial Public Class Form1
         Dim obj_Bitmap As Bitmap
         Dim sb_black As SolidBrush
 
-        g = createGraphics()
+        g = CreateGraphics()
         sb_black = New SolidBrush(Color.Black)
         obj_Bitmap = Bitmap.FromFile(parm_JLSgraphic.filename)
         obj_Bitmap.SetResolution(96, 96)
 
         If parm_direction = "UP" Then
             '//  Swing image from bottom to top until the point when fully covered
-            For i1 As Integer = 1 To parm_JLSgraphic.height
+            For i1 As Integer = 1 To parm_JLSgraphic.Height
                 ' Example with height 100: frame 1 draws the whole image squeezed into 99 rows and
                 ' blacks out row y+99; frame 100 draws at height 0, leaving only black.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width, parm_JLSgraphic.height - i1)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width, parm_JLSgraphic.Height - i1)
                 '//  Draw a 1px horizontal black rectangle at the leading edge of the image being swung
-                g.FillRectangle(sb_black, parm_JLSgraphic.x, parm_JLSgraphic.y + parm_JLSgraphic.height - i1, parm_JLSgraphic.width, 1)
+                g.FillRectangle(sb_black, parm_JLSgraphic.X, parm_JLSgraphic.Y + parm_JLSgraphic.Height - i1, parm_JLSgraphic.Width, 1)
                 kill_time(parm_killtime, 1)
             Next i1
         End If
         If parm_direction = "DOWN" Then
             '//  Swing image from top to bottom until the point when fully covered
-            For i1 As Integer = 1 To parm_JLSgraphic.height
+            For i1 As Integer = 1 To parm_JLSgraphic.Height
                 ' The top moves down one row per frame while the height shrinks by one row, so the
                 ' bottom edge stays fixed and the image squashes downward.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y + (i1), parm_JLSgraphic.width, parm_JLSgraphic.height - i1)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y + (i1), parm_JLSgraphic.Width, parm_JLSgraphic.Height - i1)
                 kill_time(parm_killtime, 1)
             Next i1
         End If
         If parm_direction = "RIGHT" Then
             '//  First traverse RIGHT the image's WIDTH, covering it with "black"
-            For i1 As Integer = 1 To parm_JLSgraphic.width
+            For i1 As Integer = 1 To parm_JLSgraphic.Width
                 ' The image moves right and narrows, keeping its right edge fixed; the black
                 ' column covers the one it has just left, at x + i1 - 1.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x + (i1), parm_JLSgraphic.y, parm_JLSgraphic.width - i1, parm_JLSgraphic.height)
+                            parm_JLSgraphic.X + (i1), parm_JLSgraphic.Y, parm_JLSgraphic.Width - i1, parm_JLSgraphic.Height)
                 '//  Draw a 1px vertical black rectangle at the leading edge of the image being swung
-                g.FillRectangle(sb_black, parm_JLSgraphic.x + i1 - 1, parm_JLSgraphic.y, 1, parm_JLSgraphic.height)
+                g.FillRectangle(sb_black, parm_JLSgraphic.X + i1 - 1, parm_JLSgraphic.Y, 1, parm_JLSgraphic.Height)
                 kill_time(parm_killtime, 1)
             Next i1
         End If
         If parm_direction = "LEFT" Then
             '//  Swing image from RIGHT to LEFT until the point when fully covered
-            For i1 As Integer = 1 To parm_JLSgraphic.width
+            For i1 As Integer = 1 To parm_JLSgraphic.Width
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, parm_JLSgraphic.width - i1, parm_JLSgraphic.height)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, parm_JLSgraphic.Width - i1, parm_JLSgraphic.Height)
                 ' The image keeps its left edge and narrows; the black column follows its
                 ' shrinking right edge at x + width - i1.
-                g.FillRectangle(sb_black, parm_JLSgraphic.x + parm_JLSgraphic.width - i1, parm_JLSgraphic.y, 1, parm_JLSgraphic.height)
+                g.FillRectangle(sb_black, parm_JLSgraphic.X + parm_JLSgraphic.Width - i1, parm_JLSgraphic.Y, 1, parm_JLSgraphic.Height)
                 kill_time(parm_killtime, 1)
             Next i1
         End If
@@ -341,14 +341,14 @@ Partial Public Class Form1
             loop_counter = 0
             ' Starts at the bottom source row and moves up one row per frame; the loop runs height
             ' times.
-            loop_counter_up = parm_JLSgraphic.height - 1
+            loop_counter_up = parm_JLSgraphic.Height - 1
             Do While loop_counter_up >= 0
                 loop_counter = loop_counter + 1
                 ' Source rows from loop_counter_up to the bottom are drawn unscaled with their
                 ' bottom edge at y + height. Example with height 100: frame 1 draws source row 99
                 ' at y+99, and frame 100 draws rows 0 to 99 starting at y.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y + parm_JLSgraphic.height - loop_counter, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y + parm_JLSgraphic.Height - loop_counter, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
                 loop_counter_up = loop_counter_up - 1
             Loop
@@ -404,11 +404,11 @@ Partial Public Class Form1
             ' DOWN uses the same source rows as overlay, but the drawing stays anchored at y, so
             ' the image slides down out of its top edge. Example with height 100: frame 1 draws
             ' source row 99 at y, and frame 2 draws rows 98 and 99 at y and y+1.
-            loop_counter_up = parm_JLSgraphic.height - 1
+            loop_counter_up = parm_JLSgraphic.Height - 1
             Do While loop_counter_up >= 0
                 loop_counter = loop_counter + 1
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
                 loop_counter_up = loop_counter_up - 1
             Loop
@@ -418,26 +418,26 @@ Partial Public Class Form1
             loop_counter = 0
             ' UP draws the top loop_counter rows just above y, so the image rises out of the line
             ' at y with its bottom row appearing first.
-            For loop_counter_up = 0 To parm_JLSgraphic.height - 1
+            For loop_counter_up = 0 To parm_JLSgraphic.Height - 1
                 loop_counter = loop_counter + 1
                 ' After the last frame, loop_counter equals height, which is how far y is moved up
                 ' below. Example: y 300 with height 100 ends at y 200.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y - loop_counter, New Rectangle(0, 0, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y - loop_counter, New Rectangle(0, 0, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
             '//  Move origin to account for the "newly" placed pixels
-            parm_JLSgraphic.y = parm_JLSgraphic.y - loop_counter
+            parm_JLSgraphic.Y = parm_JLSgraphic.Y - loop_counter
         End If
 
         If parm_direction = "RIGHT" Then
             ' RIGHT works like DOWN on columns: the rightmost source columns appear first at x and
             ' are pushed rightward as more columns are added.
-            loop_counter_right_2 = parm_JLSgraphic.width - 1
+            loop_counter_right_2 = parm_JLSgraphic.Width - 1
             Do While loop_counter_right_2 >= 0
                 loop_counter = loop_counter + 1
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, New Rectangle(loop_counter_right_2, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, New Rectangle(loop_counter_right_2, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
                 loop_counter_right_2 = loop_counter_right_2 - 1
             Loop
@@ -447,14 +447,14 @@ Partial Public Class Form1
             loop_counter = 0
             ' LEFT works like UP on columns, growing leftward from x, then moves x left by the
             ' width.
-            For loop_counter_left_2 = 0 To parm_JLSgraphic.width - 1
+            For loop_counter_left_2 = 0 To parm_JLSgraphic.Width - 1
                 loop_counter = loop_counter + 1
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x - loop_counter, parm_JLSgraphic.y, New Rectangle(0, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X - loop_counter, parm_JLSgraphic.Y, New Rectangle(0, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
             '//  Move origin to account for the "newly" placed pixels
-            parm_JLSgraphic.x = parm_JLSgraphic.x - loop_counter
+            parm_JLSgraphic.X = parm_JLSgraphic.X - loop_counter
         End If
 
         obj_Bitmap.Dispose()
@@ -502,50 +502,50 @@ Partial Public Class Form1
         If parm_direction = "DOWN" Then
             ' loop_counter counts down from height, so the clipped height runs from height-1 to 0
             ' over height frames.
-            loop_counter = parm_JLSgraphic.height
-            For loop_counter_up = 0 To parm_JLSgraphic.height - 1
+            loop_counter = parm_JLSgraphic.Height
+            For loop_counter_up = 0 To parm_JLSgraphic.Height - 1
                 loop_counter = loop_counter - 1
                 ' DOWN keeps the top rows and moves the drawing down a row per frame. Example with
                 ' height 100: frame 1 draws rows 0 to 98 at y, and frame 2 draws rows 0 to 97 at
                 ' y+1.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y + loop_counter_up, New Rectangle(0, 0, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y + loop_counter_up, New Rectangle(0, 0, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
         End If
 
         If parm_direction = "UP" Then
-            loop_counter = parm_JLSgraphic.height
-            For loop_counter_up = 0 To parm_JLSgraphic.height - 1
+            loop_counter = parm_JLSgraphic.Height
+            For loop_counter_up = 0 To parm_JLSgraphic.Height - 1
                 loop_counter = loop_counter - 1
                 ' UP keeps the drawing at y while the source window starts one row lower each
                 ' frame and gets one row shorter, so the image shrinks away from its top edge.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, New Rectangle(0, loop_counter_up, obj_Bitmap.Width, loop_counter), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
         End If
 
         If parm_direction = "RIGHT" Then
-            loop_counter = parm_JLSgraphic.width
-            For loop_counter_right_2 = 0 To parm_JLSgraphic.width - 1
+            loop_counter = parm_JLSgraphic.Width
+            For loop_counter_right_2 = 0 To parm_JLSgraphic.Width - 1
                 loop_counter = loop_counter - 1
                 ' RIGHT keeps the left-hand columns and moves the drawing one pixel right per
                 ' frame.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x + loop_counter_right_2, parm_JLSgraphic.y, New Rectangle(0, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X + loop_counter_right_2, parm_JLSgraphic.Y, New Rectangle(0, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
         End If
 
         If parm_direction = "LEFT" Then
-            loop_counter = parm_JLSgraphic.width
-            For loop_counter_left_2 = 0 To parm_JLSgraphic.width - 1
+            loop_counter = parm_JLSgraphic.Width
+            For loop_counter_left_2 = 0 To parm_JLSgraphic.Width - 1
                 loop_counter = loop_counter - 1
                 ' LEFT keeps the drawing at x while the source window starts one column further
                 ' right each frame and gets one column narrower.
                 g.DrawImage(obj_Bitmap, _
-                            parm_JLSgraphic.x, parm_JLSgraphic.y, New Rectangle(loop_counter_left_2, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
+                            parm_JLSgraphic.X, parm_JLSgraphic.Y, New Rectangle(loop_counter_left_2, 0, loop_counter, obj_Bitmap.Height), GraphicsUnit.Pixel)
                 kill_time(parm_killtime, 1)
             Next
         End If

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Threading
 Imports Microsoft.DirectX.AudioVideoPlayback
-Imports System.drawing
+Imports System.Drawing
 Imports System.Math
 Imports System.Windows.Forms
 
@@ -124,7 +124,7 @@ Partial Public Class Form1
         pressesRemaining = parm_tot_presses
         ' Str puts a leading space before a non-negative number, so Str(5) is " 5"; the trims
         ' strip it, leaving PressesString & "5".
-        LabelPressesInfo.Text = PressesString & LTrim(RTrim(Str(PressesRemaining)))
+        LabelPressesInfo.Text = PressesString & LTrim(RTrim(Str(pressesRemaining)))
         LabelPressesInfo.Left = 0
         LabelPressesInfo.AutoSize = False
         LabelPressesInfo.Width = Me.Width
@@ -140,7 +140,7 @@ Partial Public Class Form1
         ' The count is lowered before it is shown, so the label always shows what is left after
         ' the press just taken.
         pressesRemaining -= 1
-        LabelPressesInfo.Text = PressesString & LTrim(RTrim(Str(PressesRemaining)))
+        LabelPressesInfo.Text = PressesString & LTrim(RTrim(Str(pressesRemaining)))
         ' Centres the label. Because initPressesInfo made it as wide as the form, this gives 0
         ' while the form keeps that width; for example, (1024 - 1024) / 2 = 0.
         LabelPressesInfo.Left = (Width - LabelPressesInfo.Width) / 2
@@ -366,49 +366,49 @@ Partial Public Class Form1
             ' move gripper right
             XyGripperDropSound.PlayLooping()
             ' The gripper moves right until it is centred over the bar.
-            move_JLSgraphic_until(gripper, "RIGHT", bar.X + (bar.Width - gripper.Width) / 2, setKillCycles)
+            move_JLSgraphic_Until(gripper, "RIGHT", bar.X + (bar.Width - gripper.Width) / 2, setKillCycles)
             XyGripperDropSound.Stop()
             'move gripper down
             XyGripperMoveSound.PlayLooping()
             ' The gripper's bottom edge comes down to the bar's top edge.
-            move_JLSgraphic_until(gripper, "DOWN", bar.Y - gripper.Height, setKillCycles)
+            move_JLSgraphic_Until(gripper, "DOWN", bar.Y - gripper.Height, setKillCycles)
             XyGripperMoveSound.Stop()
 
             'pick up bar
             playSyncSoundDX(appPath + "xyl_pickup.wav")
             'move gripper and bar up
             XyGripperMoveSound.PlayLooping()
-            move_together_JLSgraphic_until(bar, gripper, "UP", 0, setKillCycles)
+            move_together_JLSgraphic_Until(bar, gripper, "UP", 0, setKillCycles)
             XyGripperMoveSound.Stop()
 
             'move gripper and bar right
             XyGripperDropSound.PlayLooping()
             ' Carries the bar to its own slot: the base's X plus this bar's offset.
-            move_together_JLSgraphic_until(gripper, bar, "RIGHT", Xylophone_Base.X + xy_px(n), setKillCycles)
+            move_together_JLSgraphic_Until(gripper, bar, "RIGHT", Xylophone_Base.X + xy_px(n), setKillCycles)
             XyGripperDropSound.Stop()
             ' move gripper and bar down
             XyGripperMoveSound.PlayLooping()
             ' Lowered until the bar's vertical middle reaches the base's top.
-            move_together_JLSgraphic_until(gripper, bar, "DOWN", Xylophone_Base.Y - bar.Height / 2, setKillCycles)
+            move_together_JLSgraphic_Until(gripper, bar, "DOWN", Xylophone_Base.Y - bar.Height / 2, setKillCycles)
             XyGripperMoveSound.Stop()
 
             '  move the gripper up
-            move_JLSgraphic_until(gripper, "UP", gripper.Height, setKillCycles)
+            move_JLSgraphic_Until(gripper, "UP", gripper.Height, setKillCycles)
 
             'release the bar
-            move_JLSgraphic_until(gripper, "DOWN", bar.Y - gripper.Height, setKillCycles / 4)
+            move_JLSgraphic_Until(gripper, "DOWN", bar.Y - gripper.Height, setKillCycles / 4)
 
             ' The note starts just before the final settle, so it sounds as the bar lands.
             snd.Play()
             ' The resting line drops 5 pixels per bar: bar 1 ends at base Y - 10, and bar 5 ends
             ' at base Y + 10.
-            move_together_JLSgraphic_until(gripper, bar, "DOWN", Xylophone_Base.Y - 15 + (n * 5), setKillCycles)
+            move_together_JLSgraphic_Until(gripper, bar, "DOWN", Xylophone_Base.Y - 15 + (n * 5), setKillCycles)
 
             ' move gripper up
-            move_JLSgraphic_until(gripper, "UP", 0, setKillCycles)
+            move_JLSgraphic_Until(gripper, "UP", 0, setKillCycles)
 
             'move gripper left
-            move_JLSgraphic_until(gripper, "LEFT", 0, setKillCycles)
+            move_JLSgraphic_Until(gripper, "LEFT", 0, setKillCycles)
             ' Releases this bar's note before the next round makes a new player.
             snd.Dispose()
             snd = Nothing
@@ -596,7 +596,7 @@ toy_over:
             waveDropperDownSound.PlayLooping()
 
             ' Twice the cycles for this move. The dropper stops 30 pixels above the oven's top.
-            move_JLSgraphic_until(pretzel_dropper, "DOWN", pretzel_oven.Y - pretzel_dropper.Height - 30, setKillCycles * 2)
+            move_JLSgraphic_Until(pretzel_dropper, "DOWN", pretzel_oven.Y - pretzel_dropper.Height - 30, setKillCycles * 2)
 
             waveDropperDownSound.Stop()
 
@@ -608,14 +608,14 @@ toy_over:
 
             dropperDownSound.PlayLooping()
             grow_JLSgraphic(dough, "DOWN", setKillCycles * 6)
-            move_JLSgraphic_until(dough, "DOWN", pretzel_oven.Y + pretzel_oven.Height - dough.Height - 112, setKillCycles)
+            move_JLSgraphic_Until(dough, "DOWN", pretzel_oven.Y + pretzel_oven.Height - dough.Height - 112, setKillCycles)
 
             dropperDownSound.Stop()
 
 
             waveDropperDownSound.PlayLooping()
             'give it a sound on this one
-            move_JLSgraphic_until(pretzel_dropper, "UP", 0, setKillCycles)
+            move_JLSgraphic_Until(pretzel_dropper, "UP", 0, setKillCycles)
             waveDropperDownSound.Stop()
 
             '*****************************************################
@@ -690,7 +690,7 @@ toy_over:
             ' drop your gripper
             gripperGrabSound.PlayLooping()
             ' The gripper comes down to the pretzel's top edge.
-            move_JLSgraphic_until(pretzel_gripper, "DOWN", dough.Y, setKillCycles)
+            move_JLSgraphic_Until(pretzel_gripper, "DOWN", dough.Y, setKillCycles)
             gripperGrabSound.Stop()
 
             playSyncSoundDX(appPath + "pretzel_spear.wav")
@@ -699,13 +699,13 @@ toy_over:
             gripperGrabSound.PlayLooping()
             ' Lifts the pretzel to the top. Next the pair moves right until the pretzel is centred
             ' over the box, then down until its bottom meets the box top.
-            move_together_JLSgraphic_until(dough, pretzel_gripper, "UP", 0, setKillCycles)
+            move_together_JLSgraphic_Until(dough, pretzel_gripper, "UP", 0, setKillCycles)
 
             'move gripper and dough to box
-            move_together_JLSgraphic_until(pretzel_gripper, dough, "RIGHT", bp_pretzel_box.X + (bp_pretzel_box.Width - dough.Width) / 2, setKillCycles)
+            move_together_JLSgraphic_Until(pretzel_gripper, dough, "RIGHT", bp_pretzel_box.X + (bp_pretzel_box.Width - dough.Width) / 2, setKillCycles)
 
             ' put the gripper down on top of the box and "drop" the dough
-            move_together_JLSgraphic_until(pretzel_gripper, dough, "DOWN", bp_pretzel_box.Y - dough.Height, setKillCycles)
+            move_together_JLSgraphic_Until(pretzel_gripper, dough, "DOWN", bp_pretzel_box.Y - dough.Height, setKillCycles)
             gripperGrabSound.Stop()
 
             dropperUpSound.PlayLooping()
@@ -719,9 +719,9 @@ toy_over:
 
             ' lift the gripper off of the box
             gripperGrabSound.PlayLooping()
-            move_JLSgraphic_until(pretzel_gripper, "UP", 0, setKillCycles)
+            move_JLSgraphic_Until(pretzel_gripper, "UP", 0, setKillCycles)
             ' Back to the starting X set when the gripper was created.
-            move_JLSgraphic_until(pretzel_gripper, "LEFT", pretzel_oven.X + 573 + 73, setKillCycles)
+            move_JLSgraphic_Until(pretzel_gripper, "LEFT", pretzel_oven.X + 573 + 73, setKillCycles)
             gripperGrabSound.Stop()
 
             RestartMusic(music_change)
