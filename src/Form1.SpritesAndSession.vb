@@ -118,7 +118,7 @@ Partial Public Class Form1
     ''' Height set the resting point. The source is still a single-file JLSgraphic, not a frame
     ''' sequence.
     ''' </summary>
-    Private Sub move_to_TORBEROSprite(ByRef source_JLSgraphic As JLSgraphic, ByVal dest_JLSgraphic As JLSsprite, ByVal parm_side As String, ByVal parm_killtime As Double, Optional ByVal parm_adjustX As Integer = 0, Optional ByVal parm_adjustY As Integer = 0)
+    Private Sub move_to_TORBEROSprite(ByRef source_JLSgraphic As JLSgraphic, ByVal dest_JLSsprite As JLSsprite, ByVal parm_side As String, ByVal parm_killtime As Double, Optional ByVal parm_adjustX As Integer = 0, Optional ByVal parm_adjustY As Integer = 0)
         Dim dest_Xcoord As Integer
         Dim dest_Ycoord As Integer
         Dim loopnum As Integer
@@ -144,20 +144,20 @@ Partial Public Class Form1
 
         'calculate the destination coordinates
         If parm_side = "LEFT" Then
-            dest_Xcoord = dest_JLSgraphic.X - source_JLSgraphic.Width - 1
-            dest_Ycoord = dest_JLSgraphic.Y + dest_JLSgraphic.Height / 2 - source_JLSgraphic.Height / 2
+            dest_Xcoord = dest_JLSsprite.X - source_JLSgraphic.Width - 1
+            dest_Ycoord = dest_JLSsprite.Y + dest_JLSsprite.Height / 2 - source_JLSgraphic.Height / 2
         End If
         If parm_side = "RIGHT" Then
-            dest_Xcoord = dest_JLSgraphic.X + dest_JLSgraphic.Width + 1
-            dest_Ycoord = dest_JLSgraphic.Y + dest_JLSgraphic.Height / 2 - source_JLSgraphic.Height / 2
+            dest_Xcoord = dest_JLSsprite.X + dest_JLSsprite.Width + 1
+            dest_Ycoord = dest_JLSsprite.Y + dest_JLSsprite.Height / 2 - source_JLSgraphic.Height / 2
         End If
         If parm_side = "TOP" Then
-            dest_Xcoord = dest_JLSgraphic.X + dest_JLSgraphic.Width / 2 - source_JLSgraphic.Width / 2
-            dest_Ycoord = dest_JLSgraphic.Y - source_JLSgraphic.Height - 1
+            dest_Xcoord = dest_JLSsprite.X + dest_JLSsprite.Width / 2 - source_JLSgraphic.Width / 2
+            dest_Ycoord = dest_JLSsprite.Y - source_JLSgraphic.Height - 1
         End If
         If parm_side = "BOTTOM" Then
-            dest_Xcoord = dest_JLSgraphic.X + dest_JLSgraphic.Width / 2 - source_JLSgraphic.Width / 2
-            dest_Ycoord = dest_JLSgraphic.Y + dest_JLSgraphic.Height + 1
+            dest_Xcoord = dest_JLSsprite.X + dest_JLSsprite.Width / 2 - source_JLSgraphic.Width / 2
+            dest_Ycoord = dest_JLSsprite.Y + dest_JLSsprite.Height + 1
         End If
 
         dest_Xcoord += parm_adjustX
